@@ -1,0 +1,1 @@
+<%@ Application CodeBehind="Global.asax.vb" Inherits="calvenex.Global_asax" Language="vb" %>
