@@ -37,6 +37,18 @@ Namespace Global.System.Data.OleDb
         End Function
     End Class
 
+    ''' <summary>
+    ''' The SqlDataSource that Web.config's tagMapping puts on every page: Mono's DbProviderFactories
+    ''' always answers System.Data.OleDb with its own unimplemented factory, whatever the config adds.
+    ''' </summary>
+    Public Class OleDbSqlDataSource
+        Inherits SqlDataSource
+
+        Protected Overrides Function GetDbProviderFactory() As DbProviderFactory
+            Return If(ProviderName = "System.Data.OleDb", OleDbFactory.Instance, MyBase.GetDbProviderFactory())
+        End Function
+    End Class
+
     Public Class OleDbConnection
         Inherits DbConnection
 

@@ -116,6 +116,18 @@ Public Class Browser
         Return Post(all)
     End Function
 
+    ''' <summary>Does what a link or control's javascript:__doPostBack(target, argument) does.</summary>
+    Public Function PostBack(target As String, argument As String) As String
+        Return Post(New Dictionary(Of String, String) From {{"__EVENTTARGET", target}, {"__EVENTARGUMENT", argument}})
+    End Function
+
+    ''' <summary>Clicks the postback link with the given text.</summary>
+    Public Function Click(text As String) As String
+        Dim link = Regex.Match(WebUtility.HtmlDecode(Page), "__doPostBack\('([^']*)','([^']*)'\)""[^>]*>" & Regex.Escape(text) & "</a>")
+        Assert.True(link.Success, "no link " & text)
+        Return PostBack(link.Groups(1).Value, link.Groups(2).Value)
+    End Function
+
     Public Sub SignIn(user As String, Optional password As String = Nothing)
         [Get]("Account/Login.aspx")
         Press("LoginButton", Fields("UserName", user, "Password", If(password, user & "-pass")))
@@ -136,7 +148,7 @@ Public Class Browser
     End Function
 
     Public Function SignedIn() As Boolean
-        Return _cookies.GetCookies(New Uri(_address)).Any(Function(c) c.Name = ".ASPXAUTH" AndAlso c.Value <> "")
+        Return _cookies.GetCookies(New Uri(_address)).Any(Function(c) c.Name.EndsWith("AUTH") AndAlso c.Value <> "")
     End Function
 
     Private Function Take(response As HttpResponseMessage) As String

@@ -1,0 +1,46 @@
+<Collection("site")>
+Public Class HomeTests
+    Private ReadOnly _site As SiteFixture
+
+    Public Sub New(site As SiteFixture)
+        _site = site
+    End Sub
+
+    ''' <summary>The models in the grid of cars, in its order.</summary>
+    Private Shared Function Grid(page As String) As List(Of String)
+        Dim table = Regex.Match(page, "<table[^>]*id=""ctl00_ContentPlaceHolder1_GridView1"".*?</table>", RegexOptions.Singleline).Value
+        Return Regex.Matches(table, "<tr>\s*<td>([^<]*)</td>").Select(Function(m) Net.WebUtility.HtmlDecode(m.Groups(1).Value)).ToList()
+    End Function
+
+    <Fact>
+    Public Sub HomeListsTheCarsAndShowsAndHidesTheGrid()
+        Dim browser As New Browser(_site)
+        browser.Get("")
+        Dim models = _site.Sql("SELECT model FROM cars ORDER BY ID;").Split(vbLf)
+        For Each model In models
+            Assert.Contains(Net.WebUtility.HtmlEncode(model), browser.Page)
+        Next
+        Assert.Empty(Grid(browser.Page))
+        browser.Press("btn_showgrid")
+        Assert.Equal(models, Grid(browser.Page))
+        Assert.Contains("href=""details.aspx?ID=1""", browser.Page)
+        browser.Press("btn_close")
+        Assert.Empty(Grid(browser.Page))
+        Assert.DoesNotContain("btn_close", browser.Page)
+    End Sub
+
+    <Fact>
+    Public Sub SearchByTagShowsExactlyTheTaggedCars()
+        _site.Sql("INSERT INTO tags (tagname) VALUES (@v0); INSERT INTO cartags (car_fk_id, tag_fk_id) VALUES (2, last_insert_rowid());", "fast & fun")
+        Dim browser As New Browser(_site)
+        browser.Get("Default.aspx")
+        browser.Press("Button1", browser.Fields("TextBox1", "fast & fun"))
+        Assert.Equal("?tagname=fast+%26+fun", browser.Url.Query)
+        browser.Press("btn_showgrid")
+        Assert.Equal({"GLE SUV"}, Grid(browser.Page))
+
+        browser.Press("Button1", browser.Fields("TextBox1", ""))
+        browser.Press("btn_showgrid")
+        Assert.Equal(_site.Sql("SELECT COUNT(*) FROM cars;"), Grid(browser.Page).Count.ToString())
+    End Sub
+End Class
