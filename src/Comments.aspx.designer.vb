@@ -50,6 +50,15 @@ Partial Public Class details
     Protected WithEvents GridView3 As Global.System.Web.UI.WebControls.GridView
 
     '''<summary>
+    '''SqlDataSource3 control.
+    '''</summary>
+    '''<remarks>
+    '''Auto-generated field.
+    '''To modify move field declaration from designer file to code-behind file.
+    '''</remarks>
+    Protected WithEvents SqlDataSource3 As Global.System.Web.UI.WebControls.SqlDataSource
+
+    '''<summary>
     '''SqlDataSource1 control.
     '''</summary>
     '''<remarks>

@@ -147,6 +147,12 @@ Public Class Browser
         Return result
     End Function
 
+    ''' <summary>The text of each plain cell of the table whose ID ends with the given control ID.</summary>
+    Public Function Cells(id As String) As List(Of String)
+        Dim table = Regex.Match(Page, "<table[^>]*id=""[^""]*_" & id & """.*?</table>", RegexOptions.Singleline).Value
+        Return Regex.Matches(table, "<td>([^<]*)</td>").Select(Function(m) WebUtility.HtmlDecode(m.Groups(1).Value)).ToList()
+    End Function
+
     Public Function SignedIn() As Boolean
         Return _cookies.GetCookies(New Uri(_address)).Any(Function(c) c.Name.EndsWith("AUTH") AndAlso c.Value <> "")
     End Function
