@@ -109,11 +109,11 @@ Public Class Browser
     End Function
 
     ''' <summary>Presses a button: its name and text are posted with the form.</summary>
-    Public Function Press(button As String, Optional fields As IDictionary(Of String, String) = Nothing) As String
+    Public Function Press(button As String, Optional fields As IDictionary(Of String, String) = Nothing, Optional upload As Tuple(Of String, String, Byte()) = Nothing) As String
         Dim tag = Regex.Match(Page, "<input[^>]*name=""[^""]*" & button & """[^>]*>").Value
         Dim all As New Dictionary(Of String, String)(If(fields, New Dictionary(Of String, String)))
         all(Attribute(tag, "name")) = Attribute(tag, "value")
-        Return Post(all)
+        Return Post(all, upload)
     End Function
 
     ''' <summary>Does what a link or control's javascript:__doPostBack(target, argument) does.</summary>
