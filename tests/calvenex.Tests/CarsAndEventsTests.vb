@@ -12,11 +12,8 @@ Public Class CarsAndEventsTests
     End Sub
 
     Private Function AddCar(model As String, Optional picture As Byte() = Nothing) As String
-        _browser.Get("addnewcars.aspx")
-        Dim fields = _browser.Fields("txt_model", model, "txt_productionyear", "2024", "dd_body_type", "Coupe", "dd_price1", "60",
-                                     "txt_price2", "250", "txt_specification", "V6", "txt_weblink", "https://www.example.com/cle", "rbl_michelinstars", "2")
-        _browser.Press("button_save", fields, If(picture Is Nothing, Nothing, Tuple.Create(_browser.Name("pic_upload"), "photo.jpg", picture)))
-        Return _site.Sql("SELECT model, production_year, body_type, price, features, official_site_link, michelin_stars, addedby, car_picture FROM cars WHERE model = @v0;", model)
+        Dim id = _browser.AddCar(model, picture:=picture)
+        Return _site.Sql("SELECT model, production_year, body_type, price, features, official_site_link, michelin_stars, addedby, car_picture FROM cars WHERE ID = @v0;", id)
     End Function
 
     <Fact>

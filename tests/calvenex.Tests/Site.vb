@@ -69,6 +69,7 @@ End Class
 
 ''' <summary>A browser: it keeps cookies, follows redirects and posts forms with their hidden fields.</summary>
 Public Class Browser
+    Private ReadOnly _site As SiteFixture
     Private ReadOnly _address As String
     Private ReadOnly _cookies As New CookieContainer()
     Private ReadOnly _client As HttpClient
@@ -76,6 +77,7 @@ Public Class Browser
     Public Url As Uri
 
     Public Sub New(site As SiteFixture)
+        _site = site
         _address = site.Address
         _client = New HttpClient(New HttpClientHandler() With {.CookieContainer = _cookies})
     End Sub
@@ -132,6 +134,15 @@ Public Class Browser
         [Get]("Account/Login.aspx")
         Press("LoginButton", Fields("UserName", user, "Password", If(password, user & "-pass")))
     End Sub
+
+    ''' <summary>Adds a car through addnewcars.aspx and returns its ID.</summary>
+    Public Function AddCar(model As String, Optional body As String = "Coupe", Optional year As String = "2024", Optional picture As Byte() = Nothing) As String
+        [Get]("addnewcars.aspx")
+        Press("button_save", Fields("txt_model", model, "txt_productionyear", year, "dd_body_type", body, "dd_price1", "60", "txt_price2", "250",
+                                    "txt_specification", "V6", "txt_weblink", "https://www.example.com/cle", "rbl_michelinstars", "2"),
+              If(picture Is Nothing, Nothing, Tuple.Create(Name("pic_upload"), "photo.jpg", picture)))
+        Return _site.Sql("SELECT MAX(ID) FROM cars WHERE model = @v0;", model)
+    End Function
 
     ''' <summary>The full name of the page's field whose name ends with the given ID.</summary>
     Public Function Name(id As String) As String
