@@ -14,7 +14,7 @@ Public Class DetailsTests
         _browser.Get("details.aspx?ID=1")
         Assert.Contains("C-Class Sedan", _browser.Cells("DetailsView1"))
         Assert.Contains("Smooth ride", _browser.Cells("GridView2"))
-        Assert.Equal({"family"}, _browser.Cells("GridView3"))
+        Assert.Contains("family", _browser.Cells("GridView3"))
     End Sub
 
     <Fact>

@@ -10,13 +10,15 @@ Public Class FeedTests
 
     <Fact>
     Public Sub FeedListsEveryCarNewestFirstEscaped()
-        _site.Sql("INSERT INTO cars (model, body_type) VALUES (@v0, @v1);", "Tom & Jerry <Special>", "Coupe")
-        Dim feed = XDocument.Parse(New Browser(_site).Get("rss.aspx"))
+        Dim browser As New Browser(_site)
+        browser.SignIn("amara")
+        browser.AddCar("Tom & Jerry <3")
+        Dim feed = XDocument.Parse(browser.Get("rss.aspx"))
         Dim items = feed...<item>.ToList()
         Dim ids = items.Select(Function(i) CInt(i.<link>.Value.Split("=")(1))).ToList()
         Assert.Equal(CInt(_site.Sql("SELECT COUNT(*) FROM cars;")), items.Count)
         Assert.Equal(ids.OrderByDescending(Function(i) i), ids)
-        Assert.Equal("Tom & Jerry <Special>", items(0).<title>.Value)
+        Assert.Equal("Tom & Jerry <3", items(0).<title>.Value)
         Assert.Equal("Coupe", items(0).<description>.Value)
     End Sub
 End Class

@@ -31,8 +31,10 @@ Public Class HomeTests
 
     <Fact>
     Public Sub SearchByTagShowsExactlyTheTaggedCars()
-        _site.Sql("INSERT INTO tags (tagname) VALUES (@v0); INSERT INTO cartags (car_fk_id, tag_fk_id) VALUES (2, last_insert_rowid());", "fast & fun")
         Dim browser As New Browser(_site)
+        browser.SignIn("kofi")
+        browser.Get("details.aspx?ID=2")
+        browser.Press("btn_newtag", browser.Fields("tb_newtag", "fast & fun"))
         browser.Get("Default.aspx")
         browser.Press("Button1", browser.Fields("TextBox1", "fast & fun"))
         Assert.Equal("?tagname=fast+%26+fun", browser.Url.Query)

@@ -57,8 +57,11 @@ Public Class MasterTests
 
     <Fact>
     Public Sub EachTagLinksToTheHomePagesSearchForIt()
-        _site.Sql("INSERT INTO tags (tagname) VALUES (@v0);", "road & track")
-        Dim page = New Browser(_site).Get("Default.aspx")
+        Dim browser As New Browser(_site)
+        browser.SignIn("amara")
+        browser.Get("details.aspx?ID=1")
+        browser.Press("btn_newtag", browser.Fields("tb_newtag", "road & track"))
+        Dim page = browser.Get("Default.aspx")
         Dim links = Regex.Matches(page, "href=""Default\.aspx\?tagname=([^""]*)"">([^<]*)</a>").Select(Function(m) (Net.WebUtility.UrlDecode(m.Groups(1).Value), Net.WebUtility.HtmlDecode(m.Groups(2).Value))).ToList()
         Dim tags = _site.Sql("SELECT tagname FROM tags ORDER BY tagname;").Split(vbLf)
         Assert.Equal(tags, links.Select(Function(l) l.Item1))
