@@ -1,4 +1,4 @@
-<%@ Page Title="Add a car" Language="vb" MasterPageFile="~/Site.Master" AutoEventWireup="false" CodeBehind="addnewcars.aspx.vb" Inherits="calvenex.addnewcars" %>
+<%@ Page Title="Add a car" Language="vb" MasterPageFile="~/Site.Master" AutoEventWireup="false" CodeBehind="addnewcars.aspx.vb" Inherits="calvenex.addnewcars" ClientTarget="uplevel" %>
 <asp:Content ID="BodyContent" runat="server" ContentPlaceHolderID="ContentPlaceHolder1">
     <asp:ToolkitScriptManager ID="ToolkitScriptManager1" runat="server" />
     <h2>Add a car</h2>
