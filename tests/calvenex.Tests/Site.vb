@@ -144,6 +144,12 @@ Public Class Browser
         Return _site.Sql("SELECT MAX(ID) FROM cars WHERE model = @v0;", model)
     End Function
 
+    ''' <summary>On a car's page, fills the given fields (ID, value...) and presses the button.</summary>
+    Public Sub OnCar(car As String, button As String, ParamArray fields As String())
+        [Get]("details.aspx?ID=" & car)
+        Press(button, Me.Fields(fields))
+    End Sub
+
     ''' <summary>The full name of the page's field whose name ends with the given ID.</summary>
     Public Function Name(id As String) As String
         Return Regex.Match(Page, "name=""([^""]*\$" & id & ")""").Groups(1).Value

@@ -17,14 +17,9 @@ Public Class StatisticsTests
         Return "|" & String.Join("|", browser.Cells(id)) & "|"
     End Function
 
-    Private Shared Sub Act(browser As Browser, car As String, button As String, ParamArray fields As String())
-        browser.Get("details.aspx?ID=" & car)
-        browser.Press(button, browser.Fields(fields))
-    End Sub
-
     <Fact>
     Public Sub CarsByTagsListsEachTagsCars()
-        Act(_amara, _amara.AddCar("Camper Van"), "btn_newtag", "tb_newtag", "camper")
+        _amara.OnCar(_amara.AddCar("Camper Van"), "btn_newtag", "tb_newtag", "camper")
         _amara.Get("carsbytags.aspx")
         Assert.Contains("|camper|Camper Van|", Table(_amara, "GridView1"))
         Assert.Contains("|family|C-Class Sedan|", Table(_amara, "GridView1"))
@@ -33,9 +28,9 @@ Public Class StatisticsTests
     <Fact>
     Public Sub AveragesCountRatingsAndLikes()
         Dim car = _amara.AddCar("Rated Roadster")
-        Act(_amara, car, "btn_rate", "Rating1", "3")
-        Act(_kofi, car, "btn_rate", "Rating1", "5")
-        Act(_kofi, car, "btn_like")
+        _amara.OnCar(car, "btn_rate", "Rating1", "3")
+        _kofi.OnCar(car, "btn_rate", "Rating1", "5")
+        _kofi.OnCar(car, "btn_like")
         _amara.Get("carsaverage.aspx")
         Assert.Contains("|Rated Roadster|4|2|", Table(_amara, "GridView1"))
         Assert.Contains("|Rated Roadster|1|", Table(_amara, "GridView2"))
@@ -54,10 +49,10 @@ Public Class StatisticsTests
     <Fact>
     Public Sub SiteDetailsShowsTheEightFigures()
         Dim car = _kofi.AddCar("Vintage Estate", "Estate", "1962")
-        Act(_kofi, car, "Button1", "txtbox_title", "Classic", "txtbox_commentbody", "Lovely lines")
-        Act(_kofi, car, "btn_like")
-        Act(_kofi, car, "btn_rate", "Rating1", "4")
-        Act(_kofi, car, "btn_newtag", "tb_newtag", "vintage")
+        _kofi.OnCar(car, "Button1", "txtbox_title", "Classic", "txtbox_commentbody", "Lovely lines")
+        _kofi.OnCar(car, "btn_like")
+        _kofi.OnCar(car, "btn_rate", "Rating1", "4")
+        _kofi.OnCar(car, "btn_newtag", "tb_newtag", "vintage")
         _kofi.Get("profile.aspx?dinerid=kofi")
         _kofi.Press("Button2", Nothing, Tuple.Create(_kofi.Name("pic_upload"), "old.png", IO.File.ReadAllBytes(IO.Path.Combine(_site.Folder, "carpictures", "placeholder.png"))))
         _kofi.Get("sitedetails.aspx")
