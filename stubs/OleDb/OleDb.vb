@@ -286,8 +286,8 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Function AddWithValue(parameterName As String, value As Object) As OleDbParameter
-            Dim parameter = Add(parameterName, OleDbType.Date)
-            parameter.Value = value
+            Dim parameter As New OleDbParameter() With {.ParameterName = parameterName, .Value = value}
+            _items.Add(parameter)
             Return parameter
         End Function
 

@@ -6,10 +6,9 @@ Public Class HomeTests
         _site = site
     End Sub
 
-    ''' <summary>The models in the grid of cars, in its order.</summary>
-    Private Shared Function Grid(page As String) As List(Of String)
-        Dim table = Regex.Match(page, "<table[^>]*id=""ctl00_ContentPlaceHolder1_GridView1"".*?</table>", RegexOptions.Singleline).Value
-        Return Regex.Matches(table, "<tr>\s*<td>([^<]*)</td>").Select(Function(m) Net.WebUtility.HtmlDecode(m.Groups(1).Value)).ToList()
+    ''' <summary>The models in the grid of cars, in its order: the first of each row's four plain cells.</summary>
+    Private Shared Function Grid(browser As Browser) As List(Of String)
+        Return browser.Cells("GridView1").Where(Function(cell, i) i Mod 4 = 0).ToList()
     End Function
 
     <Fact>
@@ -20,12 +19,12 @@ Public Class HomeTests
         For Each model In models
             Assert.Contains(Net.WebUtility.HtmlEncode(model), browser.Page)
         Next
-        Assert.Empty(Grid(browser.Page))
+        Assert.Empty(Grid(browser))
         browser.Press("btn_showgrid")
-        Assert.Equal(models, Grid(browser.Page))
+        Assert.Equal(models, Grid(browser))
         Assert.Contains("href=""details.aspx?ID=1""", browser.Page)
         browser.Press("btn_close")
-        Assert.Empty(Grid(browser.Page))
+        Assert.Empty(Grid(browser))
         Assert.DoesNotContain("btn_close", browser.Page)
     End Sub
 
@@ -38,10 +37,10 @@ Public Class HomeTests
         browser.Press("Button1", browser.Fields("TextBox1", "fast & fun"))
         Assert.Equal("?tagname=fast+%26+fun", browser.Url.Query)
         browser.Press("btn_showgrid")
-        Assert.Equal({"GLE SUV"}, Grid(browser.Page))
+        Assert.Equal({"GLE SUV"}, Grid(browser))
 
         browser.Press("Button1", browser.Fields("TextBox1", ""))
         browser.Press("btn_showgrid")
-        Assert.Equal(_site.Sql("SELECT COUNT(*) FROM cars;"), Grid(browser.Page).Count.ToString())
+        Assert.Equal(_site.Sql("SELECT COUNT(*) FROM cars;"), Grid(browser).Count.ToString())
     End Sub
 End Class
