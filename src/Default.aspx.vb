@@ -5,10 +5,12 @@ Public Class _Default
     Inherits System.Web.UI.Page
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' Load runs before click handlers, so each postback starts hidden until the show button
-        ' reveals it.
-        btn_close.Visible = False
-        gridzone.Visible = False
+        ' The grid starts hidden on the first request; on a postback view state keeps what the show
+        ' and close buttons chose.
+        If Not IsPostBack Then
+            btn_close.Visible = False
+            gridzone.Visible = False
+        End If
 
         ' A missing tagname also equals an empty string here.
         If Request.Params("tagname") = "" Then

@@ -23,6 +23,8 @@ Public Class HomeTests
         browser.Press("btn_showgrid")
         Assert.Equal(models, Grid(browser))
         Assert.Contains("href=""details.aspx?ID=1""", browser.Page)
+        browser.Click("1")
+        Assert.Equal(models, Grid(browser))
         browser.Press("btn_close")
         Assert.Empty(Grid(browser))
         Assert.DoesNotContain("btn_close", browser.Page)
