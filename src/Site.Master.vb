@@ -26,9 +26,8 @@ Public Class Site
 
                 If Not daterow("date_and_time") Is DBNull.Value Then
                     d = CDate(daterow("date_and_time").ToString())
-                    ' Equals compares the time as well, so only events stored at midnight color
-                    ' their day.
-                    If d.Equals(e.Day.Date) Then
+                    ' Only the date is compared, so an event colors its day whatever its time.
+                    If d.Date.Equals(e.Day.Date) Then
                         e.Cell.BackColor = Color.Chocolate
                     End If
                 End If
@@ -43,9 +42,10 @@ Public Class Site
 
     Public Sub Calendar13_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Calendar13.SelectionChanged
         Dim myconnectiontoevents As New OleDbConnection(System.Configuration.ConfigurationManager.ConnectionStrings("mercedesbenzconnectionstring").ConnectionString)
-        Dim myconnectiontoevents1 As New OleDbDataAdapter("SELECT eventname, date_and_time FROM Events WHERE date_and_time = ?", myconnectiontoevents)
+        Dim myconnectiontoevents1 As New OleDbDataAdapter("SELECT eventname, date_and_time FROM Events WHERE date_and_time >= ? AND date_and_time < ?", myconnectiontoevents)
         ' OLE DB binds ? placeholders by position, not by name.
         myconnectiontoevents1.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = Calendar13.SelectedDate
+        myconnectiontoevents1.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = Calendar13.SelectedDate.AddDays(1)
         Dim dsSelDate As New DataSet
 
         myconnectiontoevents1.Fill(dsSelDate)

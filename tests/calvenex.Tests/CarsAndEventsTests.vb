@@ -34,11 +34,11 @@ Public Class CarsAndEventsTests
     End Sub
 
     <Fact>
-    Public Sub AnEventIsStoredWithItsPlannerAndAMidnightOneColoursItsDay()
+    Public Sub AnEventIsStoredWithItsPlannerAndColoursItsDay()
         _browser.Get("createevents.aspx")
         _browser.Press("btn_save", _browser.Fields("TextBox1", "Night run", "TextBox2", "Harbour", "TextBox3", "SL Roadster", "TextBox4", Date.Today.ToString("MM/dd/yyyy"),
-                                                    "DropDownList1", "12", "TextBox5", "00", "TextBox6", "00", "DropDownList2", "AM"))
-        Assert.Equal("Night run|Harbour|SL Roadster|amara|" & Date.Today.ToString("yyyy-MM-dd") & " 00:00:00",
+                                                    "DropDownList1", "3", "TextBox5", "30", "TextBox6", "00", "DropDownList2", "PM"))
+        Assert.Equal("Night run|Harbour|SL Roadster|amara|" & Date.Today.ToString("yyyy-MM-dd") & " 15:30:00",
                      _site.Sql("SELECT eventname, venue, cars_to_use, event_planner, date_and_time FROM Events WHERE eventname = 'Night run';"))
         Assert.Matches("background-color:Chocolate;[^>]*><a[^>]*>" & Date.Today.Day & "</a>", _browser.Get("Default.aspx"))
     End Sub

@@ -39,7 +39,7 @@ Public Class MasterTests
     End Function
 
     <Fact>
-    Public Sub CalendarColoursMidnightEventsAndListsAChosenDaysEvents()
+    Public Sub CalendarColoursEventDaysAndListsAChosenDaysEvents()
         Dim browser As New Browser(_site)
         browser.Get("Account/Login.aspx")
         For i = 1 To 24
@@ -48,9 +48,11 @@ Public Class MasterTests
             browser.Click(If(shown < #12/1/2026#, ">", "<"))
         Next
         Dim coloured = Regex.Matches(browser.Page, "background-color:Chocolate;[^>]*><a[^>]*'(\d+)'").Select(Function(m) m.Groups(1).Value)
-        Assert.Equal({Day(#12/24/2026#)}, coloured)
+        Dim days = _site.Sql("SELECT DISTINCT date(date_and_time) FROM Events WHERE date_and_time LIKE '2026-12-%' ORDER BY 1;").Split(vbLf)
+        Assert.Equal(days.Select(Function(d) Day(Date.Parse(d))), coloured)
         browser.Click("24")
         Assert.Matches("<td>Winter rally</td><td>12/24/2026 12:00:00 AM</td>", browser.Page)
+        Assert.Contains("<td>Evening drive</td><td>12/24/2026 6:30:00 PM</td>", browser.Page)
         browser.Click("23")
         Assert.DoesNotContain("ctl00_GridView1", browser.Page)
     End Sub
