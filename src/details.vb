@@ -35,6 +35,8 @@ Public Class details
             img_like.Visible = False
             btn_like.Visible = True
         End If
+        reader.Close()
+        conn.Close()
     End Sub
 
     Protected Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -75,10 +77,12 @@ Public Class details
                 command.Parameters.AddWithValue("@a1", Request.QueryString("ID"))
                 command.Parameters.AddWithValue("@a2", tag.Value)
                 command.ExecuteNonQuery()
-
+                command.Dispose()
 
             End If
         Next
+        connection.Close()
+        connection.Dispose()
     End Sub
 
     Protected Sub btn_newtag_Click(sender As Object, e As EventArgs) Handles btn_newtag.Click
@@ -90,13 +94,15 @@ Public Class details
         command.Parameters.AddWithValue("@a1", tb_newtag.Text)
         command.ExecuteNonQuery()
 
-        ' The new tag's ID is taken as the highest ID in tags, so tag IDs must grow with each
-        ' insert and this must follow the insert above.
-        Dim readnewtagid As New OleDbCommand("SELECT TOP 1 ID from tags ORDER BY ID DESC", connection)
+        ' The new tag's ID is taken as the highest ID among tags of that name, so tag IDs must grow
+        ' with each insert and this must follow the insert above.
+        Dim readnewtagid As New OleDbCommand("SELECT TOP 1 ID from tags WHERE tagname = @a1 ORDER BY ID DESC", connection)
+        readnewtagid.Parameters.AddWithValue("@a1", tb_newtag.Text)
         Dim reader As OleDbDataReader
         reader = readnewtagid.ExecuteReader
         reader.Read()
         Dim readnewtagidnow = reader(0)
+        reader.Close()
 
         Dim SqlCmd As String = "INSERT INTO cartags (car_fk_id,tag_fk_id) VALUES (@a1,@a2)"
         Dim command2 As New OleDbCommand(SqlCmd, connection)
@@ -105,6 +111,11 @@ Public Class details
         'includng the tag id as tag_fk_id
         command2.Parameters.AddWithValue("@a2", readnewtagidnow)
         command2.ExecuteNonQuery()
+        connection.Close()
+        command.Dispose()
+        readnewtagid.Dispose()
+        command2.Dispose()
+        connection.Dispose()
 
     End Sub
 

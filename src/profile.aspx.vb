@@ -40,9 +40,15 @@ Public Class profile
                 ListView2.Visible = False
             End If
         Else
-            ' Redirect ends the response, so nothing after it runs.
-            Response.Redirect("profile.aspx?dinerid=" & userInfo.Item("dinerid"))
+            ' Redirect ends the response, so nothing after it runs: the reader and connection are
+            ' closed before it.
+            Dim dinerid = userInfo.Item("dinerid")
+            userInfo.Close()
+            oleConnection.Close()
+            Response.Redirect("profile.aspx?dinerid=" & dinerid)
         End If
+        userInfo.Close()
+        oleConnection.Close()
 
     End Sub
 

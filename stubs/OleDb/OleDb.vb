@@ -251,6 +251,10 @@ Namespace Global.System.Data.OleDb
             Return _rows.Read()
         End Function
 
+        Public Sub Close()
+            _rows.Close()
+        End Sub
+
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return _rows.GetEnumerator()
         End Function
