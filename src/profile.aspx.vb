@@ -64,7 +64,7 @@ Public Class profile
         ' kept.
         Dim filename As String = System.Guid.NewGuid.ToString & extension
 
-        If pic_upload.HasFile AndAlso Not IsImageExtension(extension) Then
+        If Not pic_upload.HasFile OrElse Not IsImageExtension(extension) Then
             MsgBox("Sorry, your Picture has not been saved.Check and be sure there s no mistake somewhere!!!", MsgBoxStyle.Exclamation)
             Exit Sub
         End If

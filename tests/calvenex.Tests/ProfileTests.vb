@@ -42,6 +42,10 @@ Public Class ProfileTests
         _browser.Press("Button2", Nothing, Tuple.Create(_browser.Name("pic_upload"), "notes.txt", _png))
         Assert.Contains("Sorry, your Picture has not been saved", _browser.Page)
         Assert.Equal(count, _site.Sql("SELECT COUNT(*) FROM userpictures;"))
+        _browser.Get("profile.aspx?dinerid=amara")
+        _browser.Press("Button2")
+        Assert.Contains("Sorry, your Picture has not been saved", _browser.Page)
+        Assert.Equal(count, _site.Sql("SELECT COUNT(*) FROM userpictures;"))
     End Sub
 
     <Fact>
@@ -58,6 +62,7 @@ Public Class ProfileTests
         Dim portrait = _site.Sql("SELECT portrait FROM Userprofile WHERE dinerid = 'kofi';")
         Assert.Matches("^carpictures/[0-9a-f-]{36}\.png$", portrait)
         Assert.True(File.Exists(Path.Combine(_site.Folder, portrait)))
+
     End Sub
 
     <Fact>
