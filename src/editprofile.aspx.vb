@@ -20,21 +20,25 @@ Partial Class editprofile
             command.Parameters.AddWithValue("@a6", User.Identity.Name)
             conn.Open()
             Dim reader As OleDbDataReader = command.ExecuteReader()
-            reader.Read()
+            ' A user with no Userprofile row yet gets empty fields.
+            If reader.Read() Then
 
-            'check if this field is null
-            If Not IsDBNull(reader("firstname")) Then
-                TextBox1.Text = CStr(reader("firstname"))
+                'check if this field is null
+                If Not IsDBNull(reader("firstname")) Then
+                    TextBox1.Text = CStr(reader("firstname"))
+                End If
+                If Not IsDBNull(reader("lastname")) Then
+                    TextBox2.Text = CStr(reader("lastname"))
+                End If
+                If Not IsDBNull(reader("gender")) Then
+                    TextBox3.Text = CStr(reader("gender"))
+                End If
+                If Not IsDBNull(reader("dateofbirth")) Then
+                    TextBox4.Text = CStr(reader("dateofbirth"))
+                End If
             End If
-            If Not IsDBNull(reader("lastname")) Then
-                TextBox2.Text = CStr(reader("lastname"))
-            End If
-            If Not IsDBNull(reader("gender")) Then
-                TextBox3.Text = CStr(reader("gender"))
-            End If
-            If Not IsDBNull(reader("dateofbirth")) Then
-                TextBox4.Text = CStr(reader("dateofbirth"))
-            End If
+            reader.Close()
+            conn.Close()
 
         End If
     End Sub
@@ -52,8 +56,8 @@ Partial Class editprofile
             End If
         End If
 
-        ' CDate throws on empty or unreadable text, and the text is read in the current culture.
-        Dim sqldateofbirth As DateTime = CDate(Me.TextBox4.Text)
+        ' The text is read in the current culture; empty or unreadable text stores no date of birth.
+        Dim sqldateofbirth As Object = If(IsDate(Me.TextBox4.Text), CObj(CDate(Me.TextBox4.Text).Date), DBNull.Value)
 
         Dim sqlCmd As String
         ' Without a valid upload the portrait column is left out, so the stored picture is kept.
@@ -73,7 +77,7 @@ Partial Class editprofile
         If hasportrait Then
             command.Parameters.AddWithValue("@a3", "carpictures/" + filename)
         End If
-        command.Parameters.AddWithValue("@a4", sqldateofbirth.Date)
+        command.Parameters.AddWithValue("@a4", sqldateofbirth)
         command.Parameters.AddWithValue("@a5", Me.TextBox3.Text)
         command.Parameters.AddWithValue("@a6", User.Identity.Name)
 

@@ -63,6 +63,17 @@ Public Class ProfileTests
         Assert.Matches("^carpictures/[0-9a-f-]{36}\.png$", portrait)
         Assert.True(File.Exists(Path.Combine(_site.Folder, portrait)))
 
+        browser.Get("editprofile.aspx")
+        browser.Press("Button1", browser.Fields("TextBox1", "Kwame", "TextBox2", "Mensah", "TextBox4", "", "TextBox3", "Male"))
+        Assert.Equal("Mensah||" & portrait, _site.Sql("SELECT lastname, dateofbirth, portrait FROM Userprofile WHERE dinerid = 'kofi';"))
+
+        _site.Sql("UPDATE Userprofile SET dinerid = 'kofi-away' WHERE dinerid = 'kofi';")
+        Try
+            browser.Get("editprofile.aspx")
+            Assert.DoesNotContain("value=""Kwame""", browser.Page)
+        Finally
+            _site.Sql("UPDATE Userprofile SET dinerid = 'kofi' WHERE dinerid = 'kofi-away';")
+        End Try
     End Sub
 
     <Fact>
