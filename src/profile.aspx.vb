@@ -119,7 +119,7 @@ Public Class profile
         Return False
     End Function
 
-    Protected Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_addnewcars.Click
+    Protected Sub btn_addnewcars_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_addnewcars.Click
 
 
         Response.Redirect("addnewcars.aspx")

@@ -13,7 +13,7 @@ Public Class Viewpicture
         End If
     End Sub
 
-    Protected Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_comment.Click
+    Protected Sub btn_comment_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_comment.Click
         ' OleDb binds parameters by position, not name, so these AddWithValue calls must stay in
         ' placeholder order.
         Dim sql As String = "INSERT INTO picturecomments (comment, pictureid, dinerid) VALUES(@a1,@a2,@a3)"
