@@ -13,7 +13,7 @@ Public Class Site
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' Fills on every request, postbacks included, so DayRender below always has rows to scan.
-        myda.Fill(ds, "AllTables")
+        myda.Fill(ds, "Events")
 
     End Sub
 
@@ -42,13 +42,13 @@ Public Class Site
 
     Public Sub Calendar13_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Calendar13.SelectionChanged
         Dim myconnectiontoevents As New OleDbConnection(System.Configuration.ConfigurationManager.ConnectionStrings("mercedesbenzconnectionstring").ConnectionString)
-        Dim myconnectiontoevents1 As New OleDbDataAdapter("SELECT eventname, date_and_time FROM Events WHERE date_and_time >= ? AND date_and_time < ?", myconnectiontoevents)
+        Dim myeventsadapter As New OleDbDataAdapter("SELECT eventname, date_and_time FROM Events WHERE date_and_time >= ? AND date_and_time < ?", myconnectiontoevents)
         ' OLE DB binds ? placeholders by position, not by name.
-        myconnectiontoevents1.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = Calendar13.SelectedDate
-        myconnectiontoevents1.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = Calendar13.SelectedDate.AddDays(1)
+        myeventsadapter.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = Calendar13.SelectedDate
+        myeventsadapter.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = Calendar13.SelectedDate.AddDays(1)
         Dim dsSelDate As New DataSet
 
-        myconnectiontoevents1.Fill(dsSelDate)
+        myeventsadapter.Fill(dsSelDate)
 
 
         ' With no events that day the grid is hidden rather than shown empty.
