@@ -25,7 +25,7 @@ Public Class Site
                 Dim d As Date
 
                 If Not daterow("date_and_time") Is DBNull.Value Then
-                    d = CDate(daterow("date_and_time").ToString())
+                    d = CDate(daterow("date_and_time"))
                     ' Only the date is compared, so an event colors its day whatever its time.
                     If d.Date.Equals(e.Day.Date) Then
                         e.Cell.BackColor = Color.Chocolate

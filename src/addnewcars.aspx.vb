@@ -72,9 +72,8 @@ Public Class addnewcars
     ''' </summary>
     Function getsurfix(ByVal fn As String)
 
-        Dim filename, surfix As String, arrfn() As String
-        filename = fn
-        arrfn = filename.Split(".")
+        Dim surfix As String, arrfn() As String
+        arrfn = fn.Split(".")
         surfix = arrfn(arrfn.Length - 1)
         Return "." & surfix
     End Function

@@ -29,9 +29,8 @@ Public Class createevents
         cmd.Parameters.AddWithValue("@a5", DateTime.Parse(TextBox4.Text & " " & DropDownList1.SelectedItem.Text & ":" & TextBox5.Text & ":" & TextBox6.Text & " " & DropDownList2.SelectedItem.Text))
         dconn.Open()
 
-        Dim i As Integer = cmd.ExecuteNonQuery
         ' Any nonzero row count converts to True.
-        If i Then
+        If cmd.ExecuteNonQuery Then
             dconn.Close()
             cmd.Dispose()
             dconn.Dispose()

@@ -49,8 +49,7 @@ Partial Class editprofile
         If FileUpload1.HasFile Then
             Dim surfix As String = imagesurfix(FileUpload1.PostedFile.InputStream, CStr(getsurfix(FileUpload1.FileName)))
             If surfix IsNot Nothing Then
-                Dim filenameguid As Guid = Guid.NewGuid
-                filename = filenameguid.ToString & surfix
+                filename = Guid.NewGuid.ToString & surfix
                 FileUpload1.SaveAs(Server.MapPath("carpictures") & "/" & filename)
                 hasportrait = True
             End If
@@ -95,9 +94,8 @@ Partial Class editprofile
     ''' gives ".photo".
     ''' </summary>
     Function getsurfix(ByVal fn As String)
-        Dim chps() = fn.Split(".")
-        Dim fs = chps(chps.Length - 1)
-        Return "." + fs
+        Dim parts() = fn.Split(".")
+        Return "." + parts(parts.Length - 1)
     End Function
 
     Private Function imagesurfix(ByVal data As System.IO.Stream, ByVal surfix As String) As String

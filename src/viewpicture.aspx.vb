@@ -24,8 +24,7 @@ Public Class Viewpicture
         ' The login name is stored as dinerid.
         cmd.Parameters.AddWithValue("@a3", User.Identity.Name)
         mbConn.Open()
-        Dim N As Integer = cmd.ExecuteNonQuery()
-        If N <> 0 Then
+        If cmd.ExecuteNonQuery() <> 0 Then
             mbConn.Close()
             cmd.Dispose()
             mbConn.Dispose()
