@@ -48,7 +48,7 @@ Public Class addnewcars
         sqlcom.Parameters.AddWithValue("@a6", txt_weblink.Text)
         sqlcom.Parameters.AddWithValue("@a7", "carpictures/" & picname)
         sqlcom.Parameters.AddWithValue("@a8", rbl_michelinstars.SelectedValue)
-        sqlcom.Parameters.AddWithValue("@f9", User.Identity.Name)
+        sqlcom.Parameters.AddWithValue("@a9", User.Identity.Name)
 
         ' execute the command
         'we must first open the connection

@@ -101,7 +101,7 @@ Public Class details
         Dim reader As OleDbDataReader
         reader = readnewtagid.ExecuteReader
         reader.Read()
-        Dim readnewtagidnow = reader(0)
+        Dim newtagid = reader(0)
         reader.Close()
 
         Dim SqlCmd As String = "INSERT INTO cartags (car_fk_id,tag_fk_id) VALUES (@a1,@a2)"
@@ -109,7 +109,7 @@ Public Class details
         'invoking carid in query string to be inserted as car_fk_id
         command2.Parameters.AddWithValue("@a1", Request.QueryString("ID"))
         'includng the tag id as tag_fk_id
-        command2.Parameters.AddWithValue("@a2", readnewtagidnow)
+        command2.Parameters.AddWithValue("@a2", newtagid)
         command2.ExecuteNonQuery()
         connection.Close()
         command.Dispose()
