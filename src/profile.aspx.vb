@@ -69,9 +69,7 @@ Public Class profile
             Exit Sub
         End If
 
-        If pic_upload.HasFile Then
-            pic_upload.SaveAs(Server.MapPath("carpictures") & "/" & filename)
-        End If
+        pic_upload.SaveAs(Server.MapPath("carpictures") & "/" & filename)
         Dim stringsql As String = "INSERT INTO userpictures (pictures, dinerid, uploaddate) VALUES(@a1, @a2,@a3)"
         Dim oleConnection As New OleDbConnection(System.Configuration.ConfigurationManager.ConnectionStrings("mercedesbenzconnectionstring").ConnectionString)
         Dim oleComm As New OleDbCommand(stringsql, oleConnection)
